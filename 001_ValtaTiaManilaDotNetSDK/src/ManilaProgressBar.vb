@@ -1,0 +1,99 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+
+Public Class ManilaProgressBar
+
+    Public Value_ As Integer = 0
+    Public Maximum_ As Integer = 100
+    Public Minimum_ As Integer = 0
+
+    Public FullIMG As System.Drawing.Bitmap = My.Resources.ImagesProgressBar.CS_PG_Full
+    Public EMPTYIMG As System.Drawing.Bitmap = My.Resources.ImagesProgressBar.CS_PG_Empty
+
+    Private HidedRender As Bitmap
+    Private GG As Graphics
+
+    ''' <summary>
+    ''' The background is left unpainted because OnPaint copies a full-size buffer over the control.
+    ''' </summary>
+    Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
+    End Sub
+
+    Public Property MaximumChange() As Integer
+        Get
+            Return Maximum_
+        End Get
+        Set(ByVal value As Integer)
+            Maximum_ = value
+            Refresh()
+        End Set
+    End Property
+
+    Public Property MinimumChange() As Integer
+        Get
+            Return Minimum_
+        End Get
+        Set(ByVal value As Integer)
+            Minimum_ = value
+            Refresh()
+        End Set
+    End Property
+
+    Public Property ValueChange() As Integer
+        Get
+            Return Value_
+        End Get
+        Set(ByVal value As Integer)
+            Value_ = value
+            Refresh()
+        End Set
+    End Property
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+
+        'Voodoo
+        If HidedRender Is Nothing OrElse GG Is Nothing Then
+            ' The buffer is created on first paint at the control's current size.
+            HidedRender = New Bitmap(Width, Height)
+            If GG IsNot Nothing Then
+                GG.Dispose()
+            End If
+            GG = Graphics.FromImage(HidedRender)
+        End If
+
+        With GG
+            ' The empty image is stretched over the whole control, which clears the previous fill.
+            .DrawImage(EMPTYIMG, ClientRectangle, New Rectangle(0, 0, EMPTYIMG.Width, EMPTYIMG.Height), GraphicsUnit.Pixel)
+        End With
+
+        ' A zero range skips the division and the draw to the screen.
+        If Not Maximum_ - Minimum_ = 0 Then
+
+            ' Value 30 with a range of 0 to 100 gives 0.3. At width 347 the fill is 104 pixels.
+            Dim aaa As Double = (CInt(Me.Value_)) / (CInt(Me.Maximum_ - Me.Minimum_))
+            Dim EE As Integer = CInt(Me.Width * aaa)
+
+            With GG
+                ' The whole full image is squeezed into the filled width, not cropped.
+                .DrawImage(FullIMG, New Rectangle(0, 0, EE, Height), New Rectangle(0, 0, FullIMG.Width, FullIMG.Height), GraphicsUnit.Pixel)
+            End With
+
+            e.Graphics.DrawImage(HidedRender, 0, 0)
+
+        End If
+
+    End Sub
+
+    Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
+
+        ' The buffer is rebuilt at the new size so the copy in OnPaint covers the whole control.
+        HidedRender = New Bitmap(Width, Height)
+        If GG IsNot Nothing Then
+            GG.Dispose()
+        End If
+        GG = Graphics.FromImage(HidedRender)
+
+    End Sub
+
+End Class
