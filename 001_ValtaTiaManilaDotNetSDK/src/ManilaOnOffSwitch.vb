@@ -29,6 +29,7 @@ Public Class ManilaOnOffSwitch
         Else
             Image = My.Resources.ImagesOnOffSwitch.btn_Enabled_Off_qvga
         End If
+        OnResize(EventArgs.Empty)
     End Sub
 
     ' prevent resizing

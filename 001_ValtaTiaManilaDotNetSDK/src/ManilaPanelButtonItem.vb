@@ -9,8 +9,8 @@ Public Class ManilaPanelButtonItem
 
     ' declare variable
     Dim Rect As Rectangle
-    Dim Par As KListControl
-    WithEvents Btn As ManilaButton
+    Dim Par As KListControl.KListControl
+    WithEvents Btn As New ManilaButton
 
     Private alr As Boolean
     Public Property [Bounds]() As System.Drawing.Rectangle Implements KListControl.IKListItem.Bounds
@@ -22,16 +22,16 @@ Public Class ManilaPanelButtonItem
         End Set
     End Property
 
-    Public Property [Parent]() As KListControl Implements KListControl.IKListItem.Parent
+    Public Property [Parent]() As KListControl.KListControl Implements KListControl.IKListItem.Parent
         Get
             Return Par
         End Get
-        Set(ByVal value As KListControl)
+        Set(ByVal value As KListControl.KListControl)
             Par = value
             ' alr makes sure the control is added to the parent's Controls only once, even if
             ' Parent is set again. Setting Parent to Nothing does not remove it.
             If Not value Is Nothing And alr = False Then
-                value.Controls.Add(Switch())
+                value.Controls.Add(Btn)
                 alr = True
             End If
         End Set
@@ -78,6 +78,17 @@ Public Class ManilaPanelButtonItem
             Btn.ButtonText = value
         End Set
     End Property
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements KListControl.IKListItem.Render
+        ' An empty Pos (ButtonSize resets it) is worked out here, centring the button in the row.
+        If Pos = Point.Empty Then
+            Pos = New Point((bounds.Width - Btn.Width) \ 2, (bounds.Height - Btn.Height) \ 2)
+        End If
+
+        ' The button is a real child control, so it moves only when param1 is True.
+        If param1 = True Then
+            Btn.Location = New Point(bounds.X + Pos.X, bounds.Y + Pos.Y)
+        End If
+    End Sub
     Public Event OnClick()
     Public Sub Notify() Handles Btn.Click
         RaiseEvent OnClick()

@@ -10,8 +10,8 @@ Public Class ManilaPanelCheckBoxItem
 
     ' declare variable
     Dim Rect As Rectangle
-    Dim Par As KListControl
-    Dim WithEvents Switch As ManilaCheckBox
+    Dim Par As KListControl.KListControl
+    Dim WithEvents Switch As New ManilaCheckBox
     Private alr As Boolean
     Public Property [Bounds]() As System.Drawing.Rectangle Implements KListControl.IKListItem.Bounds
         Get
@@ -21,11 +21,11 @@ Public Class ManilaPanelCheckBoxItem
             Rect = value
         End Set
     End Property
-    Public Property [Parent]() As KListControl Implements KListControl.IKListItem.Parent
+    Public Property [Parent]() As KListControl.KListControl Implements KListControl.IKListItem.Parent
         Get
             Return Par
         End Get
-        Set(ByVal value As KListControl)
+        Set(ByVal value As KListControl.KListControl)
             Par = value
             If Not value Is Nothing And alr = False Then
                 ' alr makes sure the checkbox is added to the parent's Controls only once.

@@ -9,7 +9,7 @@ Public Class ManilaPanelGeneralControlHost
 
     ' declare variable
     Dim Rect As Rectangle
-    Dim Par As KListControl
+    Dim Par As KListControl.KListControl
     Dim Ctrl As Control
     Private alr As Boolean
     Public Property [Bounds]() As System.Drawing.Rectangle Implements KListControl.IKListItem.Bounds
@@ -20,14 +20,14 @@ Public Class ManilaPanelGeneralControlHost
             Rect = value
         End Set
     End Property
-    Public Property [Parent]() As KListControl Implements KListControl.IKListItem.Parent
+    Public Property [Parent]() As KListControl.KListControl Implements KListControl.IKListItem.Parent
         Get
             Return Par
         End Get
-        Set(ByVal value As KListControl)
+        Set(ByVal value As KListControl.KListControl)
             Par = value
             If Not value Is Nothing And alr = False Then
-                value.Controls.Add(Switch())
+                value.Controls.Add(Ctrl)
                 alr = True
             End If
         End Set

@@ -9,7 +9,7 @@ Public Class ManilaPanelItem
 
     ' declare variable
     Dim Rect As Rectangle
-    Dim Par As KListControl
+    Dim Par As KListControl.KListControl
     Private alr As Boolean
     Public Property [Bounds]() As System.Drawing.Rectangle Implements KListControl.IKListItem.Bounds
         Get
@@ -19,14 +19,13 @@ Public Class ManilaPanelItem
             Rect = value
         End Set
     End Property
-    Public Property [Parent]() As KListControl Implements KListControl.IKListItem.Parent
+    Public Property [Parent]() As KListControl.KListControl Implements KListControl.IKListItem.Parent
         Get
             Return Par
         End Get
-        Set(ByVal value As KListControl)
+        Set(ByVal value As KListControl.KListControl)
             Par = value
             If Not value Is Nothing And alr = False Then
-                value.Controls.Add(Switch())
                 alr = True
             End If
         End Set

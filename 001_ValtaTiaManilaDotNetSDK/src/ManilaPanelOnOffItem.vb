@@ -43,13 +43,13 @@ Public Class ManilaPanelOnOffItem
 
         End Set
     End Property
-    Private WithEvents Switch As ManilaOnOffSwitch
+    Private WithEvents Switch As New ManilaOnOffSwitch
     Private alr As Boolean
 
     Private diff As Integer
     Private diff2 As Integer
 
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean)
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements IKListItem.Render
 
         ' Nothing compares as 0 for an Integer, so the offset is worked out on the first render
         ' and kept after that. A result of 0 is worked out again on each call. For example, a row
