@@ -22,13 +22,7 @@ Public Class ControlTests
         AddHandler b.Click, Sub() clicks += 1
         Dim shot As Bitmap = Snap(b)
         Assert.Equal(ButtonUp, shot.GetPixel(10, 20).ToArgb() And &HFFFFFF)
-        Dim dark As Integer = 0
-        For x As Integer = 40 To 80
-            For y As Integer = 10 To 30
-                If shot.GetPixel(x, y).R < 100 Then dark += 1
-            Next
-        Next
-        Assert.True(dark > 5, "the text is drawn in the middle")
+        Assert.True(DarkPixels(shot, New Rectangle(40, 10, 40, 20)) > 5, "the text is drawn in the middle")
 
         Mouse(b, "OnMouseDown", 10, 10)
         Assert.Equal(ButtonDown, Pixel(b, 10, 20))

@@ -28,13 +28,7 @@ Public Class ListRowTests
         Dim shot As Bitmap = Snap(List)
         Assert.Equal(Color.Red.ToArgb(), shot.GetPixel(15, 25).ToArgb())
         For Each line As Rectangle In {New Rectangle(70, 14, 60, 14), New Rectangle(70, 42, 60, 12)}
-            Dim dark As Integer = 0
-            For x As Integer = line.Left To line.Right
-                For y As Integer = line.Top To line.Bottom
-                    If shot.GetPixel(x, y).R < 128 Then dark += 1
-                Next
-            Next
-            Assert.True(dark > 5, "text at " & line.ToString())
+            Assert.True(DarkPixels(shot, line) > 5, "text at " & line.ToString())
         Next
         Assert.Empty(List.Controls)
     End Sub

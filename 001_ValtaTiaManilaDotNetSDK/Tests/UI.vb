@@ -27,6 +27,17 @@ Module UI
         Return bmp
     End Function
 
+    ' How many dark (text) pixels an area of a picture holds.
+    Function DarkPixels(ByVal shot As Bitmap, ByVal area As Rectangle) As Integer
+        Dim dark As Integer = 0
+        For x As Integer = area.Left To area.Right
+            For y As Integer = area.Top To area.Bottom
+                If shot.GetPixel(x, y).R < 128 Then dark += 1
+            Next
+        Next
+        Return dark
+    End Function
+
     Function Pixel(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Integer
         Return Snap(c).GetPixel(x, y).ToArgb() And &HFFFFFF
     End Function
