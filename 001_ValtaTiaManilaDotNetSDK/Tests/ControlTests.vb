@@ -100,6 +100,13 @@ Public Class ControlTests
         Dim shot As Bitmap = Snap(bar)
         Assert.Equal(BarFull, shot.GetPixel(50, 9).ToArgb() And &HFFFFFF)
         Assert.Equal(BarEmpty, shot.GetPixel(70, 9).ToArgb() And &HFFFFFF)
+        ' From 50 to 150, the value 100 fills half.
+        bar.MinimumChange = 50
+        bar.MaximumChange = 150
+        bar.ValueChange = 100
+        shot = Snap(bar)
+        Assert.Equal(BarFull, shot.GetPixel(90, 9).ToArgb() And &HFFFFFF)
+        Assert.Equal(BarEmpty, shot.GetPixel(110, 9).ToArgb() And &HFFFFFF)
     End Sub
 
     <Theory>

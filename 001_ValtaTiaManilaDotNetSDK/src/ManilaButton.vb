@@ -28,10 +28,11 @@ Public Class ManilaButton
         Else
             e.Graphics.DrawImage(My.Resources.ImagesButton.ses_btn_retry_nor, Me.ClientRectangle)
         End If
-        Dim format As New StringFormat()
-        format.Alignment = StringAlignment.Center
-        format.LineAlignment = StringAlignment.Center
-        e.Graphics.DrawString(Txt, Me.Font, New SolidBrush(Me.ForeColor), Me.ClientRectangle, format)
+        Using format As New StringFormat(), brush As New SolidBrush(Me.ForeColor)
+            format.Alignment = StringAlignment.Center
+            format.LineAlignment = StringAlignment.Center
+            e.Graphics.DrawString(Txt, Me.Font, brush, Me.ClientRectangle, format)
+        End Using
     End Sub
 
     ' the pressed bitmap shows while the button is held

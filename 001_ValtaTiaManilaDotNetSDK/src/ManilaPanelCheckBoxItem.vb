@@ -78,13 +78,13 @@ Public Class ManilaPanelCheckBoxItem
         Dim y As Integer = bounds.Y
 
         ' Draw Line
-        g.DrawLine(New Pen(Color.Black), 0, y, Common.ScreenWidth, y)
+        g.DrawLine(Pens.Black, 0, y, Common.ScreenWidth, y)
 
         If Common.ScreenIsVGA = True Then
             ' The QVGA offsets are half the VGA ones: text x 35 instead of 70, lines at 7 and 20
             ' instead of 14 and 42.
-            g.DrawString(text1, textfont1, New SolidBrush(Color.Black), 70, y + 14)
-            g.DrawString(text2, textfont2, New SolidBrush(Color.Black), 70, y + 42)
+            g.DrawString(text1, textfont1, Brushes.Black, 70, y + 14)
+            g.DrawString(text2, textfont2, Brushes.Black, 70, y + 42)
 
             ' The checkbox is a real child control, so it moves only when param1 is True and
             ' otherwise keeps its last position. The right margin is 16 on VGA and 8 otherwise.
@@ -92,13 +92,15 @@ Public Class ManilaPanelCheckBoxItem
                 Switch.Location = New Point(Common.ScreenWidth - 16 - Switch.Width, bounds.Y + diff)
             End If
         Else
-            g.DrawString(text1, textfont1, New SolidBrush(Color.Black), 35, y + 7)
-            g.DrawString(text2, textfont2, New SolidBrush(Color.Black), 35, y + 20)
+            g.DrawString(text1, textfont1, Brushes.Black, 35, y + 7)
+            g.DrawString(text2, textfont2, Brushes.Black, 35, y + 20)
 
             If param1 = True Then
                 Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
             End If
         End If
+        textfont1.Dispose()
+        textfont2.Dispose()
     End Sub
     Public Event StatusChanged(ByVal Checked As Boolean)
     Public Sub Notify(ByVal Checked As Boolean) Handles Switch.CheckStateChanged

@@ -57,19 +57,21 @@ Public Class ManilaPanelItem
         Dim y As Integer = bounds.Y
 
         ' Draw Line
-        g.DrawLine(New Pen(Color.Black), 0, y, Common.ScreenWidth, y)
+        g.DrawLine(Pens.Black, 0, y, Common.ScreenWidth, y)
 
         textfont1 = New Font("Helvetica Neue OTS", 9, FontStyle.Regular)
         textfont2 = New Font("Helvetica Neue OTS", 7, FontStyle.Regular)
 
         ' The QVGA text offsets are half the VGA ones, matching the halved screen resolution.
         If Common.ScreenIsVGA = True Then
-            g.DrawString(text1, textfont1, New SolidBrush(Color.Black), 70, y + 14)
-            g.DrawString(text2, textfont2, New SolidBrush(Color.Black), 70, y + 42)
+            g.DrawString(text1, textfont1, Brushes.Black, 70, y + 14)
+            g.DrawString(text2, textfont2, Brushes.Black, 70, y + 42)
         Else
-            g.DrawString(text1, textfont1, New SolidBrush(Color.Black), 35, y + 7)
-            g.DrawString(text2, textfont2, New SolidBrush(Color.Black), 35, y + 20)
+            g.DrawString(text1, textfont1, Brushes.Black, 35, y + 7)
+            g.DrawString(text2, textfont2, Brushes.Black, 35, y + 20)
         End If
+        textfont1.Dispose()
+        textfont2.Dispose()
     End Sub
     ''' <summary>
     ''' Nothing in this class raises this event.

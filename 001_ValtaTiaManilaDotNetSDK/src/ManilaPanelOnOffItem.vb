@@ -75,7 +75,7 @@ Public Class ManilaPanelOnOffItem
 
         Dim Y As Integer = bounds.Y
 
-        g.DrawLine(New Pen(Color.Black), 0, Y, Common.ScreenWidth, Y)
+        g.DrawLine(Pens.Black, 0, Y, Common.ScreenWidth, Y)
 
         Dim f1 As New Font("Helvetica Neue OTS", 9, FontStyle.Regular)
         Dim txt1 As String = text1
@@ -85,9 +85,9 @@ Public Class ManilaPanelOnOffItem
 
         If Common.ScreenIsVGA Then
 
-            g.DrawString(txt1, f1, New SolidBrush(Color.Black), 70, Y + 14)
+            g.DrawString(txt1, f1, Brushes.Black, 70, Y + 14)
             ' The second line sits 42 below the row top on VGA and 20 below it otherwise.
-            g.DrawString(txt2, f2, New SolidBrush(Color.Black), 70, Y + 14 + 14 + 14)
+            g.DrawString(txt2, f2, Brushes.Black, 70, Y + 14 + 14 + 14)
 
             ' The switch is a real child control, so it is moved only when param1 is set.
             ' Otherwise it stays where it was last placed.
@@ -97,14 +97,16 @@ Public Class ManilaPanelOnOffItem
 
         Else
 
-            g.DrawString(txt1, f1, New SolidBrush(Color.Black), 35, Y + 7)
-            g.DrawString(txt2, f2, New SolidBrush(Color.Black), 35, Y + 7 + 7 + 6)
+            g.DrawString(txt1, f1, Brushes.Black, 35, Y + 7)
+            g.DrawString(txt2, f2, Brushes.Black, 35, Y + 7 + 7 + 6)
 
             If param1 Then
                 Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
             End If
 
         End If
+        f1.Dispose()
+        f2.Dispose()
 
     End Sub
     ' Events and delegates

@@ -66,11 +66,11 @@ Public Class ManilaProgressBar
             .DrawImage(EMPTYIMG, ClientRectangle, New Rectangle(0, 0, EMPTYIMG.Width, EMPTYIMG.Height), GraphicsUnit.Pixel)
         End With
 
-        ' A zero range skips the division and the draw to the screen.
+        ' A zero range skips the division and the fill.
         If Not Maximum_ - Minimum_ = 0 Then
 
             ' Value 30 with a range of 0 to 100 gives 0.3. At width 347 the fill is 104 pixels.
-            Dim aaa As Double = (CInt(Me.Value_)) / (CInt(Me.Maximum_ - Me.Minimum_))
+            Dim aaa As Double = (CInt(Me.Value_ - Me.Minimum_)) / (CInt(Me.Maximum_ - Me.Minimum_))
             Dim EE As Integer = CInt(Me.Width * aaa)
 
             With GG
@@ -78,9 +78,9 @@ Public Class ManilaProgressBar
                 .DrawImage(FullIMG, New Rectangle(0, 0, EE, Height), New Rectangle(0, 0, FullIMG.Width, FullIMG.Height), GraphicsUnit.Pixel)
             End With
 
-            e.Graphics.DrawImage(HidedRender, 0, 0)
-
         End If
+
+        e.Graphics.DrawImage(HidedRender, 0, 0)
 
     End Sub
 
@@ -88,10 +88,13 @@ Public Class ManilaProgressBar
         MyBase.OnResize(e)
 
         ' The buffer is rebuilt at the new size so the copy in OnPaint covers the whole control.
-        HidedRender = New Bitmap(Width, Height)
         If GG IsNot Nothing Then
             GG.Dispose()
         End If
+        If HidedRender IsNot Nothing Then
+            HidedRender.Dispose()
+        End If
+        HidedRender = New Bitmap(Width, Height)
         GG = Graphics.FromImage(HidedRender)
 
     End Sub
