@@ -34,6 +34,7 @@ namespace SmartDeviceProject2
             Process proc = new Process();
             proc.StartInfo.FileName = "StopCleaner.exe";
             proc.Start();
+            proc.Dispose();
             }
             else
             {
@@ -55,6 +56,7 @@ namespace SmartDeviceProject2
                 Process proc = new Process();
                 proc.StartInfo.FileName = "MemCleanStart.exe";
                 proc.Start();
+                proc.Dispose();
                 return true;
             }
             else
