@@ -10,8 +10,8 @@ Public Class ManilaProgressBar
     Public FullIMG As System.Drawing.Bitmap = My.Resources.ImagesProgressBar.CS_PG_Full
     Public EMPTYIMG As System.Drawing.Bitmap = My.Resources.ImagesProgressBar.CS_PG_Empty
 
-    Private HidedRender As Bitmap
-    Private GG As Graphics
+    Private Buffer As Bitmap
+    Private BufferGraphics As Graphics
 
     ''' <summary>
     ''' The background is left unpainted because OnPaint copies a full-size buffer over the control.
@@ -52,16 +52,16 @@ Public Class ManilaProgressBar
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
         'Voodoo
-        If HidedRender Is Nothing OrElse GG Is Nothing Then
+        If Buffer Is Nothing OrElse BufferGraphics Is Nothing Then
             ' The buffer is created on first paint at the control's current size.
-            HidedRender = New Bitmap(Width, Height)
-            If GG IsNot Nothing Then
-                GG.Dispose()
+            Buffer = New Bitmap(Width, Height)
+            If BufferGraphics IsNot Nothing Then
+                BufferGraphics.Dispose()
             End If
-            GG = Graphics.FromImage(HidedRender)
+            BufferGraphics = Graphics.FromImage(Buffer)
         End If
 
-        With GG
+        With BufferGraphics
             ' The empty image is stretched over the whole control, which clears the previous fill.
             .DrawImage(EMPTYIMG, ClientRectangle, New Rectangle(0, 0, EMPTYIMG.Width, EMPTYIMG.Height), GraphicsUnit.Pixel)
         End With
@@ -70,17 +70,17 @@ Public Class ManilaProgressBar
         If Not Maximum_ - Minimum_ = 0 Then
 
             ' Value 30 with a range of 0 to 100 gives 0.3. At width 347 the fill is 104 pixels.
-            Dim aaa As Double = (CInt(Me.Value_ - Me.Minimum_)) / (CInt(Me.Maximum_ - Me.Minimum_))
-            Dim EE As Integer = CInt(Me.Width * aaa)
+            Dim fraction As Double = (Me.Value_ - Me.Minimum_) / (Me.Maximum_ - Me.Minimum_)
+            Dim fillWidth As Integer = CInt(Me.Width * fraction)
 
-            With GG
+            With BufferGraphics
                 ' The whole full image is squeezed into the filled width, not cropped.
-                .DrawImage(FullIMG, New Rectangle(0, 0, EE, Height), New Rectangle(0, 0, FullIMG.Width, FullIMG.Height), GraphicsUnit.Pixel)
+                .DrawImage(FullIMG, New Rectangle(0, 0, fillWidth, Height), New Rectangle(0, 0, FullIMG.Width, FullIMG.Height), GraphicsUnit.Pixel)
             End With
 
         End If
 
-        e.Graphics.DrawImage(HidedRender, 0, 0)
+        e.Graphics.DrawImage(Buffer, 0, 0)
 
     End Sub
 
@@ -88,14 +88,14 @@ Public Class ManilaProgressBar
         MyBase.OnResize(e)
 
         ' The buffer is rebuilt at the new size so the copy in OnPaint covers the whole control.
-        If GG IsNot Nothing Then
-            GG.Dispose()
+        If BufferGraphics IsNot Nothing Then
+            BufferGraphics.Dispose()
         End If
-        If HidedRender IsNot Nothing Then
-            HidedRender.Dispose()
+        If Buffer IsNot Nothing Then
+            Buffer.Dispose()
         End If
-        HidedRender = New Bitmap(Width, Height)
-        GG = Graphics.FromImage(HidedRender)
+        Buffer = New Bitmap(Width, Height)
+        BufferGraphics = Graphics.FromImage(Buffer)
 
     End Sub
 
