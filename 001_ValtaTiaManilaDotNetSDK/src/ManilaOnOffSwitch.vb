@@ -18,7 +18,7 @@ Public Class ManilaOnOffSwitch
     ''' <summary>
     ''' Starts Off, which matches the Off bitmap the constructor loads.
     ''' </summary>
-    Dim ret As Status = Status.Off
+    Dim StatusValue As Status = Status.Off
 
 
     ' declare constructor
@@ -47,13 +47,13 @@ Public Class ManilaOnOffSwitch
     Public Event StatusChanged(ByVal Status As Status)
     Public Property CurrentStatus() As Status
         Get
-            Return ret
+            Return StatusValue
         End Get
         Set(ByVal value As Status)
             ' The field is stored before the bitmap and the event, so handlers that read
             ' CurrentStatus see the new value. The event fires on every assignment, even when the
             ' value is unchanged.
-            ret = value
+            StatusValue = value
             SetStatusCore(value)
             RaiseEvent StatusChanged(value)
         End Set
@@ -64,7 +64,7 @@ Public Class ManilaOnOffSwitch
         MyBase.OnEnabledChanged(e)
         ' Re-picks the bitmap so that enabling or disabling swaps the image set without changing
         ' the status.
-        SetStatusCore(ret)
+        SetStatusCore(StatusValue)
     End Sub
     Protected Sub SetStatusCore(ByVal Stat As Status)
         If Common.ScreenIsVGA Then
@@ -176,10 +176,9 @@ Public Class ManilaOnOffSwitch
         End If
 
         '// check if the mouse was released within the client area
-        Dim rectA As Rectangle = Me.ClientRectangle
         ' A release outside the client rectangle cancels the press: the status stays and the
         ' normal bitmap is restored.
-        If rectA.Contains(e.X, e.Y) Then
+        If Me.ClientRectangle.Contains(e.X, e.Y) Then
             If Me.CurrentStatus = Status.Off Then
                 ' if mouse is in client area, status off
                 Me.CurrentStatus = Status.[On]
@@ -187,9 +186,9 @@ Public Class ManilaOnOffSwitch
                 ' if mouse is in client area, status on
                 Me.CurrentStatus = Status.Off
             End If
-            SetStatusCore(ret)
+            SetStatusCore(StatusValue)
         Else
-            SetStatusCore(ret)
+            SetStatusCore(StatusValue)
         End If
     End Sub
 End Class
