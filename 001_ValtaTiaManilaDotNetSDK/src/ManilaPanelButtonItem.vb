@@ -78,14 +78,14 @@ Public Class ManilaPanelButtonItem
             Btn.ButtonText = value
         End Set
     End Property
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements KListControl.IKListItem.Render
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal placeControl As Boolean) Implements KListControl.IKListItem.Render
         ' An empty Pos (ButtonSize resets it) is worked out here, centring the button in the row.
         If Pos = Point.Empty Then
             Pos = New Point((bounds.Width - Btn.Width) \ 2, (bounds.Height - Btn.Height) \ 2)
         End If
 
-        ' The button is a real child control, so it moves only when param1 is True.
-        If param1 = True Then
+        ' The button is a real child control, so it moves only when placeControl is True.
+        If placeControl = True Then
             Btn.Location = New Point(bounds.X + Pos.X, bounds.Y + Pos.Y)
         End If
     End Sub

@@ -49,7 +49,7 @@ Public Class ManilaPanelCheckBoxItem
     Dim diff As Integer
     Dim diff2 As Integer
     Dim text1, text2 As String
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements KListControl.IKListItem.Render
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal placeControl As Boolean) Implements KListControl.IKListItem.Render
         Dim textfont1 As New Font("Helvetica Neue OTS", 9, FontStyle.Regular)
         Dim textfont2 As New Font("Helvetica Neue OTS", 7, FontStyle.Regular)
 
@@ -86,16 +86,16 @@ Public Class ManilaPanelCheckBoxItem
             g.DrawString(text1, textfont1, Brushes.Black, 70, y + 14)
             g.DrawString(text2, textfont2, Brushes.Black, 70, y + 42)
 
-            ' The checkbox is a real child control, so it moves only when param1 is True and
+            ' The checkbox is a real child control, so it moves only when placeControl is True and
             ' otherwise keeps its last position. The right margin is 16 on VGA and 8 otherwise.
-            If param1 = True Then
+            If placeControl = True Then
                 Switch.Location = New Point(Common.ScreenWidth - 16 - Switch.Width, bounds.Y + diff)
             End If
         Else
             g.DrawString(text1, textfont1, Brushes.Black, 35, y + 7)
             g.DrawString(text2, textfont2, Brushes.Black, 35, y + 20)
 
-            If param1 = True Then
+            If placeControl = True Then
                 Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
             End If
         End If

@@ -49,7 +49,7 @@ Public Class ManilaPanelGeneralControlHost
     ''' MaxValue in both coordinates marks that no offset has been captured yet.
     ''' </summary>
     Dim originallocation As New Point(Integer.MaxValue, Integer.MaxValue)
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal param1 As Boolean) Implements KListControl.IKListItem.Render
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal placeControl As Boolean) Implements KListControl.IKListItem.Render
         ' The control's location at the first render with a control becomes its fixed offset
         ' within the row. An offset of (5,10) in a row at (0,120) places the control at (5,130).
         If originallocation.X = Integer.MaxValue And originallocation.Y = Integer.MaxValue AndAlso Not Ctrl Is Nothing Then
@@ -57,8 +57,8 @@ Public Class ManilaPanelGeneralControlHost
         End If
 
         If Not Ctrl Is Nothing Then
-            ' The control is repositioned only when param1 is True.
-            If param1 = True Then
+            ' The control is repositioned only when placeControl is True.
+            If placeControl = True Then
                 Ctrl.Location = New Point(bounds.X + originallocation.X, bounds.Y + originallocation.Y)
             End If
         End If

@@ -34,7 +34,7 @@ Public Class ManilaPanelItem
     ' Calculate
     Dim diff2 As Integer
     Dim text1, text2 As String
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements KListControl.IKListItem.Render
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal placeControl As Boolean) Implements KListControl.IKListItem.Render
         If Not img Is Nothing Then
             If diff2 = Nothing Then
                 ' Computed once from the first bounds and image: a row 60 high with an icon 32

@@ -49,7 +49,7 @@ Public Class ManilaPanelOnOffItem
     Private diff As Integer
     Private diff2 As Integer
 
-    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean) Implements IKListItem.Render
+    Public Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal placeControl As Boolean) Implements IKListItem.Render
 
         ' Nothing compares as 0 for an Integer, so the offset is worked out on the first render
         ' and kept after that. A result of 0 is worked out again on each call. For example, a row
@@ -89,9 +89,9 @@ Public Class ManilaPanelOnOffItem
             ' The second line sits 42 below the row top on VGA and 20 below it otherwise.
             g.DrawString(txt2, f2, Brushes.Black, 70, Y + 14 + 14 + 14)
 
-            ' The switch is a real child control, so it is moved only when param1 is set.
+            ' The switch is a real child control, so it is moved only when placeControl is set.
             ' Otherwise it stays where it was last placed.
-            If param1 Then
+            If placeControl Then
                 Switch.Location = New Point(Common.ScreenWidth - 16 - Switch.Width, bounds.Y + diff)
             End If
 
@@ -100,7 +100,7 @@ Public Class ManilaPanelOnOffItem
             g.DrawString(txt1, f1, Brushes.Black, 35, Y + 7)
             g.DrawString(txt2, f2, Brushes.Black, 35, Y + 7 + 7 + 6)
 
-            If param1 Then
+            If placeControl Then
                 Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
             End If
 

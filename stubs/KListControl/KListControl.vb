@@ -15,7 +15,7 @@ Namespace KListControl
         Property Value() As Object
         Property XIndex() As Integer
         Property YIndex() As Integer
-        Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal param1 As Boolean)
+        Sub Render(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal placeControl As Boolean)
     End Interface
 
     Public Class KListControl
