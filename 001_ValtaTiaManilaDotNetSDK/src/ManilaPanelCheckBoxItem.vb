@@ -11,7 +11,7 @@ Public Class ManilaPanelCheckBoxItem
     ' declare variable
     Dim Rect As Rectangle
     Dim Par As KListControl.KListControl
-    Dim WithEvents Switch As New ManilaCheckBox
+    Dim WithEvents CheckBox As New ManilaCheckBox
     Private alr As Boolean
     Public Property [Bounds]() As System.Drawing.Rectangle Implements KListControl.IKListItem.Bounds
         Get
@@ -29,7 +29,7 @@ Public Class ManilaPanelCheckBoxItem
             Par = value
             If Not value Is Nothing And alr = False Then
                 ' alr makes sure the checkbox is added to the parent's Controls only once.
-                value.Controls.Add(Switch)
+                value.Controls.Add(CheckBox)
                 alr = True
             End If
         End Set
@@ -38,10 +38,10 @@ Public Class ManilaPanelCheckBoxItem
     ' Expose
     Public Property [Enabled]() As Boolean
         Get
-            Return Switch.Enabled
+            Return CheckBox.Enabled
         End Get
         Set(ByVal value As Boolean)
-            Switch.Enabled = value
+            CheckBox.Enabled = value
         End Set
     End Property
 
@@ -58,7 +58,7 @@ Public Class ManilaPanelCheckBoxItem
         ' each render. Division gives a Double that is rounded into the Integer: 61 and 30 give
         ' 15.5, which is stored as 16.
         If diff = Nothing Then
-            diff = (bounds.Height / 2) - (Switch.Height / 2)
+            diff = (bounds.Height / 2) - (CheckBox.Height / 2)
         End If
 
         If Not img Is Nothing Then
@@ -89,21 +89,21 @@ Public Class ManilaPanelCheckBoxItem
             ' The checkbox is a real child control, so it moves only when placeControl is True and
             ' otherwise keeps its last position. The right margin is 16 on VGA and 8 otherwise.
             If placeControl = True Then
-                Switch.Location = New Point(Common.ScreenWidth - 16 - Switch.Width, bounds.Y + diff)
+                CheckBox.Location = New Point(Common.ScreenWidth - 16 - CheckBox.Width, bounds.Y + diff)
             End If
         Else
             g.DrawString(text1, textfont1, Brushes.Black, 35, y + 7)
             g.DrawString(text2, textfont2, Brushes.Black, 35, y + 20)
 
             If placeControl = True Then
-                Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
+                CheckBox.Location = New Point(Common.ScreenWidth - 8 - CheckBox.Width, bounds.Y + diff)
             End If
         End If
         textfont1.Dispose()
         textfont2.Dispose()
     End Sub
     Public Event StatusChanged(ByVal Checked As Boolean)
-    Public Sub Notify(ByVal Checked As Boolean) Handles Switch.CheckStateChanged
+    Public Sub Notify(ByVal Checked As Boolean) Handles CheckBox.CheckStateChanged
         RaiseEvent StatusChanged(Checked)
     End Sub
 
@@ -149,10 +149,10 @@ Public Class ManilaPanelCheckBoxItem
 
     Public Property Checked() As Boolean
         Get
-            Return Switch.Checked
+            Return CheckBox.Checked
         End Get
         Set(ByVal value As Boolean)
-            Switch.Checked = value
+            CheckBox.Checked = value
         End Set
     End Property
 
@@ -211,7 +211,7 @@ Public Class ManilaPanelCheckBoxItem
         If Not Me.disposedValue Then
             ' The checkbox is disposed only when disposing is True.
             If disposing Then
-                Switch.Dispose()
+                CheckBox.Dispose()
             End If
         End If
         Me.disposedValue = True
