@@ -66,8 +66,7 @@ Public Class ManilaPanelButtonItem
         End Get
         Set(ByVal value As Single)
             ' Each set creates a new Tahoma font at the given size, always with the Regular style.
-            Dim font As New Font("Tahoma", value, FontStyle.Regular)
-            Btn.Font = font
+            Btn.Font = New Font("Tahoma", value, FontStyle.Regular)
         End Set
     End Property
     Public Property ButtonText() As String

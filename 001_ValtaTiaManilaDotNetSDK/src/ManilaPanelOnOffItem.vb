@@ -78,16 +78,14 @@ Public Class ManilaPanelOnOffItem
         g.DrawLine(Pens.Black, 0, Y, Common.ScreenWidth, Y)
 
         Dim f1 As New Font("Helvetica Neue OTS", 9, FontStyle.Regular)
-        Dim txt1 As String = text1
 
         Dim f2 As New Font("Helvetica Neue OTS", 7, FontStyle.Regular)
-        Dim txt2 As String = text2
 
         If Common.ScreenIsVGA Then
 
-            g.DrawString(txt1, f1, Brushes.Black, 70, Y + 14)
+            g.DrawString(text1, f1, Brushes.Black, 70, Y + 14)
             ' The second line sits 42 below the row top on VGA and 20 below it otherwise.
-            g.DrawString(txt2, f2, Brushes.Black, 70, Y + 14 + 14 + 14)
+            g.DrawString(text2, f2, Brushes.Black, 70, Y + 42)
 
             ' The switch is a real child control, so it is moved only when placeControl is set.
             ' Otherwise it stays where it was last placed.
@@ -97,8 +95,8 @@ Public Class ManilaPanelOnOffItem
 
         Else
 
-            g.DrawString(txt1, f1, Brushes.Black, 35, Y + 7)
-            g.DrawString(txt2, f2, Brushes.Black, 35, Y + 7 + 7 + 6)
+            g.DrawString(text1, f1, Brushes.Black, 35, Y + 7)
+            g.DrawString(text2, f2, Brushes.Black, 35, Y + 20)
 
             If placeControl Then
                 Switch.Location = New Point(Common.ScreenWidth - 8 - Switch.Width, bounds.Y + diff)
