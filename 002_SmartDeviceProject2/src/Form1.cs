@@ -75,7 +75,7 @@ namespace SmartDeviceProject2
         /// </summary>
         public void accept_tbox()
         {
-            String val = textBox1.Text.ToString();
+            String val = textBox1.Text;
             if (textBox1.Text.Length > 0)
             {
                 Int32 number = Convert.ToInt32(val);
@@ -146,10 +146,10 @@ namespace SmartDeviceProject2
         private void Form1_Load(object sender, EventArgs e)
         {
            RegistryKey settings = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Apps\\MemoryCleaner\\Settings");
-            Globalis.member2 = (string)settings.GetValue("Time");
+            Globalis.Time = (string)settings.GetValue("Time");
             settings.Close();
             // Parsing and reformatting shows a stored "045" as "45".
-            Int32 time=Convert.ToInt32(Globalis.member2);
+            Int32 time=Convert.ToInt32(Globalis.Time);
             textBox1.Text = Convert.ToString(time);
 
         }

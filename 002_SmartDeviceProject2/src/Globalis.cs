@@ -5,6 +5,6 @@ namespace SmartDeviceProject2
     /// </summary>
     public static class Globalis
     {
-        public static string member2;
+        public static string Time;
     }
 }
