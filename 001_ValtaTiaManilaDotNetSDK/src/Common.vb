@@ -34,13 +34,13 @@ Public Class Common
     ''' <summary>
     ''' The working area excludes taskbars, so it can be smaller than the physical screen.
     ''' </summary>
-    Friend Shared Shadows ReadOnly Property ScreenWidth() As Integer
+    Friend Shared ReadOnly Property ScreenWidth() As Integer
         Get
             Return Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
         End Get
     End Property
 
-    Friend Shared Shadows ReadOnly Property ScreenHeight() As Integer
+    Friend Shared ReadOnly Property ScreenHeight() As Integer
         Get
             Return Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
         End Get
